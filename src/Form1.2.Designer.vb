@@ -1,0 +1,51 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button3 As Button
+    Friend WithEvents WebBrowser1 As WebBrowser
+    Friend WithEvents ActivationToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SupportToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ObtainGoogleDriveShareLinkToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToShareFilesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents HowToSetupGoogleDriveToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CloseToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents CopyToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PasteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Button2 As Button
+    Friend WithEvents Button1 As Button
+    Friend WithEvents Label2 As Label
+    Friend WithEvents TextBox2 As TextBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents TextBox1 As TextBox
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents ClearToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Button4 As Button
+    Friend WithEvents Button5 As Button
+    Friend WithEvents Button6 As Button
+    Friend WithEvents Button7 As Button
+    Friend WithEvents Button8 As Button
+    Friend WithEvents DataGridView1 As DataGridView
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ProgressBar1 As ProgressBar
+    Friend WithEvents ClearListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CopyListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
+    Friend WithEvents CopyToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents CopyRowToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CopyAllToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ExportToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ExportRowToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ExportAllToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Button9 As Button
+    Friend WithEvents OptionsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OfflineModeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Label4 As Label
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents DocumentTypeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DocxToolStripMenuItem As ToolStripMenuItem
+End Class
