@@ -116,6 +116,11 @@ Partial Public Class Form1
         If FormWindowState.Minimized = WindowState Then
             Hide()
         End If
+        ' Any exception from adjustGridSize is dropped, so resizing never shows an error.
+        Try
+            adjustGridSize()
+        Catch ex As Exception
 
+        End Try
     End Sub
 End Class

@@ -173,8 +173,6 @@ Partial Public Class Form1
                     IDCHECK = Mid(IDCHECK, IDNAME + Len(FolderIDCheck) + 2, Len(IDCHECK))
                     returnvalue = Mid(IDCHECK, 4, IDCHECK.IndexOf("\" & FolderIDCheck))
                     ID_OF_FILE = Mid(IDCHECK, 1, Len(returnvalue))
-                    ' Each pass of this loop also moves sourceRemaining forward by the same ptr.
-                    sourceRemaining = Mid(sourceRemaining, ptr + Len(URL_ID), Len(sourceRemaining))
 
                     If ID_OF_FILE.Contains("/") Or ID_OF_FILE.Contains("\") Then
                         ID_OF_FILE = ""
@@ -792,12 +790,345 @@ Partial Public Class Form1
         UnknownCount = 0
     End Sub
 
-    Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        ' Any exception from adjustGridSize is dropped, so resizing never shows an error.
-        Try
-            adjustGridSize()
-        Catch ex As Exception
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
+        dt.Columns.Add("Path")
+        dt.Columns.Add("Name")
+        dt.Columns.Add("Direct Link")
+        dtF.Columns.Add("Folder")
+        dtF.Columns.Add("Folder Link")
+        DataGridView1.DataSource = dt
+        DataGridView2.DataSource = dtF
+        DataGridView1.ContextMenuStrip = ContextMenuStrip1
+        ' In the form's components, the worker is disposed with the form and raises Disposed.
+        components.Add(BackgroundWorker1)
+        Me.Text = ProgramName & " " & versionnumber
+        CheckForInternet()
+        ActivationToolStripMenuItem.Visible = BobMarlies
+    End Sub
 
+    ''' <summary>
+    ''' IsInternet is True only in online mode and when Google Drive answers.
+    ''' </summary>
+    Sub CheckForInternet()
+        IsInternet = False
+        If onlinemode = True Then
+            Try
+                Dim objhttpReq As HttpWebRequest = WebRequest.Create("https://drive.google.com")
+                objhttpReq.GetResponse().Close()
+                IsInternet = True
+            Catch ex As Exception
+
+            End Try
+        End If
+        If IsInternet = True Then
+            Label4.Text = "ONLINE"
+            Label4.BackColor = Color.LimeGreen
+        Else
+            Label4.Text = "OFFLINE"
+            Label4.BackColor = Color.Red
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows dt, the folders the walk recorded, and the listed paths as a tree.
+    ''' </summary>
+    Sub updatelist()
+        DataGridView1.DataSource = dt
+        dtF.Rows.Clear()
+        For index As Integer = 0 To CompleteLSTFolders.Count - 1
+            dtF.Rows.Add(CompleteLSTFolders(index), "https://drive.google.com/drive/folders/" & CompleteLSTIDS(index))
+        Next
+        TreeView1.Nodes.Clear()
+        For Each row As DataRow In dt.Rows
+            Dim nodes As TreeNodeCollection = TreeView1.Nodes
+            For Each part As String In row(0).ToString.Split("\"c)
+                If Not nodes.ContainsKey(part) Then nodes.Add(part, part)
+                nodes = nodes(part).Nodes
+            Next
+        Next
+        TreeView1.ExpandAll()
+        Button9.Enabled = dt.Rows.Count > 0
+    End Sub
+
+    Sub clearlst()
+        dt.Rows.Clear()
+        dtF.Rows.Clear()
+        TreeView1.Nodes.Clear()
+        For Each lst As List(Of String) In {lstFOLDERS, lstFILES, lstIDS, lstFOLDERS2, lstFILES2, lstIDS2, lstFOLDERS3, lstFILES3, lstIDS3, CompleteLSTFolders, CompleteLSTIDS, CompleteLSTFilesS}
+            lst.Clear()
+        Next
+    End Sub
+
+    Sub adjustGridSize()
+        DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click, PasteToolStripMenuItem.Click
+        TextBox1.Text = Clipboard.GetText()
+        Dim fileLink As Match = Regex.Match(TextBox1.Text, "^https://drive\.google\.com/(?:file/d/|open\?id=)([^/?&#]+)")
+        Dim docLink As Match = Regex.Match(TextBox1.Text, "^https://docs\.google\.com/(document|spreadsheets|presentation)/d/([^/?&#]+)")
+        Dim folderLink As Match = Regex.Match(TextBox1.Text, "^https://drive\.google\.com/drive/folders/([^/?&#]+)")
+        IsFile = fileLink.Success
+        Isdoc = docLink.Success
+        If folderLink.Success Then
+            IDNumber = folderLink.Groups(1).Value
+            Label3.Text = ""
+            ShowDirectLink(False)
+            ' The grid is unbound while the worker fills dt, and updatelist binds it again.
+            DataGridView1.DataSource = Nothing
+            bgw_complete = False
+            Dim loading As New Form3
+            loading.Show()
+            BackgroundWorker1.RunWorkerAsync(IDNumber)
+            Do Until bgw_complete
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            loading.Close()
+            updatelist()
+        ElseIf IsFile = True Or Isdoc = True Then
+            If IsFile = True Then
+                IDNumber = fileLink.Groups(1).Value
+                ResourceKey = Regex.Match(TextBox1.Text, "resourcekey=([^&#]+)").Groups(1).Value
+                TextBox2.Text = "https://drive.google.com/uc?id=" & IDNumber & "&export=download"
+            Else
+                IDNumber = docLink.Groups(2).Value
+                Select Case docLink.Groups(1).Value
+                    Case "document" : TextBox2.Text = "https://docs.google.com/document/d/" & IDNumber & "/export?format=" & DocFileType
+                    Case "spreadsheets" : TextBox2.Text = "https://docs.google.com/spreadsheets/d/" & IDNumber & "/export?format=" & SheetsFileType
+                    Case Else : TextBox2.Text = "https://docs.google.com/presentation/d/" & IDNumber & "/export/" & PresentationFileType
+                End Select
+            End If
+            Label3.Text = ""
+            ShowDirectLink(True)
+            addtolist_File(TextBox2.Text)
+        Else
+            Label3.Text = "Link is not valid."
+            ShowDirectLink(False)
+        End If
+    End Sub
+
+    Sub ShowDirectLink(visible As Boolean)
+        For Each c As Control In {TextBox2, Label2, Button2, Button4, Button8}
+            c.Visible = visible
+        Next
+        Button3.Enabled = visible
+    End Sub
+
+    ''' <summary>
+    ''' Walks the folder and then, level by level, the subfolders each walk queued. No control is
+    ''' touched here.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        Try
+            SecondFolderRun("", "", e.Argument)
+            Dim files As New List(Of String)(lstFILES2)
+            Dim folders As New List(Of String)(lstFOLDERS2)
+            Dim ids As New List(Of String)(lstIDS2)
+            Do While ids.Count > 0
+                Dim nextFiles As New List(Of String)
+                Dim nextFolders As New List(Of String)
+                Dim nextIds As New List(Of String)
+                For index As Integer = 0 To ids.Count - 1
+                    thirdFolderRun(files(index), folders(index), ids(index))
+                    nextFiles.AddRange(lstFILES)
+                    nextFolders.AddRange(lstFOLDERS)
+                    nextIds.AddRange(lstIDS)
+                Next
+                files = nextFiles
+                folders = nextFolders
+                ids = nextIds
+            Loop
+        Finally
+            bgw_complete = True
         End Try
+    End Sub
+
+    Private Sub BackgroundWorker1_Disposed(sender As Object, e As EventArgs) Handles BackgroundWorker1.Disposed
+        downloaderSTOP = True
+        bgw_complete = True
+    End Sub
+
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
+        addtolist_File(TextBox2.Text)
+    End Sub
+
+    Sub CopyText(text As String)
+        If text <> "" Then Clipboard.SetText(text)
+    End Sub
+
+    Function RowText(row As DataRow) As String
+        Return String.Join(vbTab, row.ItemArray)
+    End Function
+
+    Function ListText() As String
+        Return String.Join(vbCrLf, dt.Rows.Cast(Of DataRow).Select(Function(row) RowText(row)))
+    End Function
+
+    Function CurrentRowText() As String
+        Return RowText(CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView).Row)
+    End Function
+
+    Sub ExportText(text As String)
+        Dim save As New SaveFileDialog
+        save.Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
+        save.InitialDirectory = LastSavedFolder
+        If save.ShowDialog() = DialogResult.OK Then
+            LastSavedFolder = Path.GetDirectoryName(save.FileName)
+            File.WriteAllText(save.FileName, text)
+        End If
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click, CopyToolStripMenuItem.Click
+        CopyText(TextBox2.Text)
+    End Sub
+
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click, CopyListToolStripMenuItem.Click
+        CopyText(String.Join(vbCrLf, dt.Rows.Cast(Of DataRow).Select(Function(row) row(2).ToString)))
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click, ClearToolStripMenuItem.Click
+        TextBox1.Text = ""
+        TextBox2.Text = ""
+        ShowDirectLink(False)
+    End Sub
+
+    Private Sub ClearListToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ClearListToolStripMenuItem.Click
+        clearlst()
+        updatelist()
+    End Sub
+
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click, ExportAllToolStripMenuItem.Click
+        ExportText(ListText())
+    End Sub
+
+    Private Sub ContextMenuStrip1_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
+        e.Cancel = dt.Rows.Count = 0
+    End Sub
+
+    Private Sub CopyToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CopyToolStripMenuItem1.Click
+        CopyText(DataGridView1.CurrentCell.Value.ToString)
+    End Sub
+
+    Private Sub CopyRowToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyRowToolStripMenuItem.Click
+        CopyText(CurrentRowText())
+    End Sub
+
+    Private Sub CopyAllToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyAllToolStripMenuItem.Click
+        CopyText(ListText())
+    End Sub
+
+    Private Sub ExportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportToolStripMenuItem.Click
+        ExportText(DataGridView1.CurrentCell.Value.ToString)
+    End Sub
+
+    Private Sub ExportRowToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportRowToolStripMenuItem.Click
+        ExportText(CurrentRowText())
+    End Sub
+
+    ''' <summary>
+    ''' Downloads every row that has a link into the chosen folder at the row's path, waiting
+    ''' downloadspeed milliseconds between files. Rows the trial locked are skipped.
+    ''' </summary>
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
+        Dim folder As New FolderBrowserDialog
+        If folder.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Dim failed As String = ""
+        downloaderSTOP = False
+        ProgressBar1.Maximum = dt.Rows.Count
+        ProgressBar1.Value = 0
+        For Each row As DataRow In dt.Rows
+            If downloaderSTOP = True Then Exit For
+            Dim url As String = row(2).ToString
+            If url <> "" And url <> "Please Purchase to Unlock" Then
+                Try
+                    Dim target As String = Path.Combine(folder.SelectedPath, row(0).ToString.Replace("\"c, Path.DirectorySeparatorChar))
+                    Directory.CreateDirectory(Path.GetDirectoryName(target))
+                    My.Computer.Network.DownloadFile(url, target, "", "", False, 100000, True)
+                Catch ex As Exception
+                    failed = failed & vbCrLf & row(0).ToString & ": " & ex.Message
+                End Try
+                Dim waitUntil As Date = Now.AddMilliseconds(downloadspeed)
+                Do While Now < waitUntil And downloaderSTOP = False
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(10)
+                Loop
+            End If
+            If downloaderSTOP = False Then ProgressBar1.Value = ProgressBar1.Value + 1
+        Next
+        If failed <> "" Then MsgBox("These files could not be downloaded:" & failed)
+    End Sub
+
+    ''' <summary>
+    ''' Checks only the chosen item of a group and returns its place in the group.
+    ''' </summary>
+    Function CheckOnly(chosen As Object, ParamArray group() As ToolStripMenuItem) As Integer
+        For Each item In group
+            item.Checked = item Is chosen
+        Next
+        Return Array.IndexOf(group, chosen)
+    End Function
+
+    Private Sub SecondToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SecondToolStripMenuItem.Click, SecondToolStripMenuItem1.Click, SecondToolStripMenuItem2.Click, SecondToolStripMenuItem3.Click, SecondToolStripMenuItem4.Click, SecondsToolStripMenuItem.Click
+        downloadspeed = {0, 500, 1000, 5000, 10000, 15000}(CheckOnly(sender, SecondToolStripMenuItem, SecondToolStripMenuItem1, SecondToolStripMenuItem2, SecondToolStripMenuItem3, SecondToolStripMenuItem4, SecondsToolStripMenuItem))
+    End Sub
+
+    Private Sub DocxToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DocxToolStripMenuItem.Click, OdtToolStripMenuItem.Click, RichTextFormatrtfToolStripMenuItem.Click, PDFDocumentpdfToolStripMenuItem.Click, PlainTexttxtToolStripMenuItem.Click, WebPagehtmlToolStripMenuItem.Click, WebPagezippedToolStripMenuItem.Click, EPUBPublicationepubToolStripMenuItem.Click
+        DocFileType = {"docx", "odt", "rtf", "pdf", "txt", "html", "zip", "epub"}(CheckOnly(sender, DocxToolStripMenuItem, OdtToolStripMenuItem, RichTextFormatrtfToolStripMenuItem, PDFDocumentpdfToolStripMenuItem, PlainTexttxtToolStripMenuItem, WebPagehtmlToolStripMenuItem, WebPagezippedToolStripMenuItem, EPUBPublicationepubToolStripMenuItem))
+    End Sub
+
+    Private Sub MicrosoftExcelxlsxToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MicrosoftExcelxlsxToolStripMenuItem.Click, OpenDocumentFormatodsToolStripMenuItem.Click, PDFDocumentpdfToolStripMenuItem1.Click, WebPagehtmlToolStripMenuItem1.Click, WebPagezipToolStripMenuItem.Click, CommaseparatedValuescsvOnlyOnCurrentSheetToolStripMenuItem.Click, TabseparatedValuestsvOnlyOnCurrentSheetToolStripMenuItem.Click
+        SheetsFileType = {"xlsx", "ods", "pdf", "html", "zip", "csv", "tsv"}(CheckOnly(sender, MicrosoftExcelxlsxToolStripMenuItem, OpenDocumentFormatodsToolStripMenuItem, PDFDocumentpdfToolStripMenuItem1, WebPagehtmlToolStripMenuItem1, WebPagezipToolStripMenuItem, CommaseparatedValuescsvOnlyOnCurrentSheetToolStripMenuItem, TabseparatedValuestsvOnlyOnCurrentSheetToolStripMenuItem))
+    End Sub
+
+    Private Sub MicrosoftPowerPointpptxToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MicrosoftPowerPointpptxToolStripMenuItem.Click, ODPDocumentodpToolStripMenuItem.Click, PDFDocumentpdfToolStripMenuItem2.Click, PlainTexttxtToolStripMenuItem1.Click, JPEGImagejpgOnlyOnCurrentSlideToolStripMenuItem.Click, PNGImagepngOnlyOnCurrentSlideToolStripMenuItem.Click, ScalableVectorGraphicssvgOnlyOnCurrentSlideToolStripMenuItem.Click
+        PresentationFileType = {"pptx", "odp", "pdf", "txt", "jpg", "png", "svg"}(CheckOnly(sender, MicrosoftPowerPointpptxToolStripMenuItem, ODPDocumentodpToolStripMenuItem, PDFDocumentpdfToolStripMenuItem2, PlainTexttxtToolStripMenuItem1, JPEGImagejpgOnlyOnCurrentSlideToolStripMenuItem, PNGImagepngOnlyOnCurrentSlideToolStripMenuItem, ScalableVectorGraphicssvgOnlyOnCurrentSlideToolStripMenuItem))
+    End Sub
+
+    Private Sub OfflineModeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OfflineModeToolStripMenuItem.Click
+        onlinemode = OfflineModeToolStripMenuItem.Checked
+        CheckForInternet()
+    End Sub
+
+    Private Sub EnableGoogleDocsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EnableGoogleDocsToolStripMenuItem.Click
+        GoogleDocsEnabled = EnableGoogleDocsToolStripMenuItem.Checked
+    End Sub
+
+    Private Sub AboutToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem1.Click
+        Form2.Show()
+    End Sub
+
+    Private Sub ToShareFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ToShareFilesToolStripMenuItem.Click
+        MsgBox("To share files via Google Drive:" & vbCrLf & "1. Upload the files or folder to your Google Drive." & vbCrLf & "2. Right-click it and choose Share." & vbCrLf & "3. Under General access choose 'Anyone with the link'.")
+    End Sub
+
+    Private Sub ObtainGoogleDriveShareLinkToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ObtainGoogleDriveShareLinkToolStripMenuItem.Click
+        MsgBox("To obtain a Google Drive share link:" & vbCrLf & "1. Right-click the shared file or folder in Google Drive." & vbCrLf & "2. Choose Copy link." & vbCrLf & "3. Press Paste here to convert it.")
+    End Sub
+
+    Private Sub SupportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SupportToolStripMenuItem.Click
+        System.Diagnostics.Process.Start("mailto:support@samplevendor.example")
+    End Sub
+
+    Private Sub ActivationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ActivationToolStripMenuItem.Click
+        System.Diagnostics.Process.Start(PurchasePage)
+    End Sub
+
+    Private Sub ActivationToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ActivationToolStripMenuItem1.Click
+        If MsgBox("This copy of " & ProgramName & " runs as the trial: a list gets " & TrialLimit & " direct links." & vbCrLf & "Open the purchase page?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            System.Diagnostics.Process.Start(PurchasePage)
+        End If
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        System.Diagnostics.Process.Start(TextBox2.Text)
+    End Sub
+
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
+        MsgBox(ProgramName & " version " & versionnumber & ", updated " & LastDayUpdated)
+    End Sub
+
+    Private Sub CloseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CloseToolStripMenuItem.Click
+        Me.Close()
     End Sub
 End Class
