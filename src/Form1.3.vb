@@ -944,7 +944,11 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub BackgroundWorker1_Disposed(sender As Object, e As EventArgs) Handles BackgroundWorker1.Disposed
+    ''' <summary>
+    ''' Ends a download loop or the walk's wait. Mono's BackgroundWorker does not raise Disposed, so
+    ''' the form's closing runs this too.
+    ''' </summary>
+    Private Sub BackgroundWorker1_Disposed(sender As Object, e As EventArgs) Handles BackgroundWorker1.Disposed, Me.FormClosed
         downloaderSTOP = True
         bgw_complete = True
     End Sub

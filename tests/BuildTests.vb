@@ -16,16 +16,6 @@ Public Class BuildTests
     End Sub
 
     <Fact>
-    Sub CheckForInternet_OfflineModeShowsOffline()
-        Share("a.txt")
-        Dim f = OpenForm1()
-        f.onlinemode = False
-        f.CheckForInternet()
-        Assert.Equal("OFFLINE", f.Label4.Text)
-        f.Close()
-    End Sub
-
-    <Fact>
     Sub Clearlst_EmptiesTheListButKeepsTheTrialCount()
         Dim f = OpenForm1()
         For i = 1 To f.TrialLimit

@@ -50,8 +50,8 @@ Module Helpers
         Return table.Rows.Cast(Of DataRow).Select(Function(row) row(index).ToString).ToArray()
     End Function
 
-    Private Function Member(owner As Object, name As String) As Object
-        Return owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
+    Private Function Member(owner As Object, type As Type, name As String) As Object
+        Return type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
     End Function
 
     ''' <summary>
@@ -67,12 +67,11 @@ Module Helpers
                 timer.Dispose()
                 Dim owner As Object = dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(dialog)
                 If TypeOf owner Is FileDialog Then
-                    CType(Member(owner, "fileNameComboBox"), ComboBox).Text = path
-                    CType(Member(owner, "openSaveButton"), Button).PerformClick()
+                    CType(Member(owner, GetType(FileDialog), "fileNameComboBox"), ComboBox).Text = path
+                    CType(Member(owner, GetType(FileDialog), "openSaveButton"), Button).PerformClick()
                 ElseIf TypeOf owner Is FolderBrowserDialog Then
-                    Dim tree As Object = Member(owner, "folderBrowserTreeView")
-                    tree.GetType().GetProperty("SelectedPath", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).SetValue(tree, path)
-                    CType(Member(owner, "okButton"), Button).PerformClick()
+                    CType(owner, FolderBrowserDialog).SelectedPath = path
+                    CType(Member(owner, GetType(FolderBrowserDialog), "okButton"), Button).PerformClick()
                 Else
                     dialog.Close()
                 End If
