@@ -47,7 +47,7 @@ Public Class PasteTests
         Assert.Equal({"Root\top.txt", "Root\Sub\s1.txt", "Root\Sub\s2.txt", "Root\Sub\s3.txt", "Root\Sub\Deep\d1.txt"},
                      Column(List(f), 0).OrderBy(Function(p) p.Length).ThenBy(Function(p) p).ToArray())
         Assert.Contains("https://drive.google.com/uc?id=" & DriveStandIn.IdOf("/Sub/Deep/d1.txt") & "&export=download", Column(List(f), 2))
-        Dim folders = Column(CType(f.DataGridView2.DataSource, DataTable), 0)
+        Dim folders = f.DataGridView2.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells(0).Value.ToString)
         Assert.Contains("Root\Sub", folders)
         Assert.Contains("Root\Sub\Deep", folders)
         Assert.Equal("top.txt", f.TreeView1.Nodes("Root").Nodes("top.txt").Text)
