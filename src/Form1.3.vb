@@ -802,6 +802,8 @@ Partial Public Class Form1
         ' In the form's components, the worker is disposed with the form and raises Disposed.
         components.Add(BackgroundWorker1)
         Me.Text = ProgramName & " " & versionnumber
+        Label3.Text = ""
+        Label5.Text = ""
         CheckForInternet()
         ActivationToolStripMenuItem.Visible = BobMarlies
     End Sub
@@ -834,14 +836,10 @@ Partial Public Class Form1
     ''' </summary>
     Sub updatelist()
         DataGridView1.DataSource = dt
-        ' Mono's grid misses rows added to its table right after the table is cleared, so it is
-        ' bound again once the table is filled.
-        DataGridView2.DataSource = Nothing
         dtF.Rows.Clear()
         For index As Integer = 0 To CompleteLSTFolders.Count - 1
             dtF.Rows.Add(CompleteLSTFolders(index), "https://drive.google.com/drive/folders/" & CompleteLSTIDS(index))
         Next
-        DataGridView2.DataSource = dtF
         TreeView1.Nodes.Clear()
         For Each row As DataRow In dt.Rows
             Dim nodes As TreeNodeCollection = TreeView1.Nodes

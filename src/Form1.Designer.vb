@@ -707,6 +707,7 @@ Partial Class Form1
         Me.DataGridView1.Location = New System.Drawing.Point(6, 158)
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.Size = New System.Drawing.Size(531, 269)
         Me.DataGridView1.TabIndex = 29
         '
@@ -911,6 +912,7 @@ Partial Class Form1
         Me.DataGridView2.Location = New System.Drawing.Point(6, 20)
         Me.DataGridView2.Name = "DataGridView2"
         Me.DataGridView2.ReadOnly = True
+        Me.DataGridView2.AllowUserToAddRows = False
         Me.DataGridView2.Size = New System.Drawing.Size(230, 196)
         Me.DataGridView2.TabIndex = 35
         '

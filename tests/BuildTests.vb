@@ -12,6 +12,7 @@ Public Class BuildTests
         Assert.Equal("G-Drive Linker 4.0.0.13", f.Text)
         Assert.True(f.ActivationToolStripMenuItem.Available)
         Assert.Equal("ONLINE", f.Label4.Text)
+        Assert.Equal("", f.Label3.Text & f.Label5.Text)
         f.Close()
     End Sub
 
