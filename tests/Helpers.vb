@@ -50,6 +50,10 @@ Module Helpers
         Return table.Rows.Cast(Of DataRow).Select(Function(row) row(index).ToString).ToArray()
     End Function
 
+    Function Shown(grid As DataGridView, index As Integer) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(row) CStr(row.Cells(index).Value)).ToArray()
+    End Function
+
     Private Function Member(owner As Object, type As Type, name As String) As Object
         Return type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
     End Function

@@ -12,11 +12,10 @@ Public Class PasteTests
         Assert.True(f.TextBox2.Visible And f.Label2.Visible And f.Button2.Visible And f.Button3.Enabled)
         Assert.Equal("", f.Label3.Text)
         Assert.Equal({"photo.jpg", "photo.jpg", direct}, List(f).Rows(0).ItemArray.Cast(Of String).ToArray())
-        Dim shown = Function() f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(2).Value)).ToArray()
-        Assert.Equal({direct}, shown())
+        Assert.Equal({direct}, Shown(f.DataGridView1, 2))
         f.Button8.PerformClick()
         Assert.Equal({direct, direct}, Column(List(f), 2))
-        Assert.Equal({direct, direct}, shown())
+        Assert.Equal({direct, direct}, Shown(f.DataGridView1, 2))
         f.Close()
     End Sub
 
@@ -50,7 +49,7 @@ Public Class PasteTests
         Assert.Equal({"Root\top.txt", "Root\Sub\s1.txt", "Root\Sub\s2.txt", "Root\Sub\s3.txt", "Root\Sub\Deep\d1.txt"},
                      Column(List(f), 0).OrderBy(Function(p) p.Length).ThenBy(Function(p) p).ToArray())
         Assert.Contains("https://drive.google.com/uc?id=" & DriveStandIn.IdOf("/Sub/Deep/d1.txt") & "&export=download", Column(List(f), 2))
-        Dim folders = f.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString)
+        Dim folders = Shown(f.DataGridView2, 0)
         Assert.Contains("Root\Sub", folders)
         Assert.Contains("Root\Sub\Deep", folders)
         Assert.Equal("top.txt", f.TreeView1.Nodes("Root").Nodes("top.txt").Text)
