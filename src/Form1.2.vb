@@ -7,9 +7,9 @@ Imports System.Data.OleDb
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Public CurMajorVersion As Long = 3
     Public HotKey As String = "HKEY_CURRENT_USER\Software\GT\GDLR\" & CStr(CurMajorVersion)
     Public SoftHotKey As String = "Software\GT\GDLR\" & CStr(CurMajorVersion)
-    Public CurMajorVersion As Long = 3
     Public CurPerVersion As Long = 4
     Public TrialLimit As Integer = 5
     Public ProgramName As String = "G-Drive Linker"

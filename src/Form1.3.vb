@@ -55,10 +55,12 @@ Partial Public Class Form1
         Dim buffer As Int32 = 40000000
 
         Dim objreadstreamAS As StreamReader
-        objreadstreamAS = New StreamReader(objhttpRespAS.GetResponseStream, System.Text.Encoding.ASCII, False, buffer)
+        objreadstreamAS = New StreamReader(objhttpRespAS.GetResponseStream, System.Text.Encoding.UTF8, False, buffer)
         Dim sourceAS As String
 
         sourceAS = objreadstreamAS.ReadToEnd
+        objreadstreamAS.Close()
+        objhttpRespAS.Close()
 
         ' Mid is 1-based. Character 34 is the first one after the 33-character prefix, and Mid
         ' clamps the over-long length, so URL_ID equals Folder_ID. Example: Folder_ID "abc" gives
@@ -258,7 +260,7 @@ Partial Public Class Form1
 
                             If SheetsFileType = "copy" Then
 
-                                downloadurl2 = "https://docs.google.com/document/d/" & ID_OF_FILE & "/" & SheetsFileType
+                                downloadurl2 = "https://docs.google.com/spreadsheets/d/" & ID_OF_FILE & "/" & SheetsFileType
 
                             End If
 
@@ -270,7 +272,7 @@ Partial Public Class Form1
 
                             If PresentationFileType = "copy" Then
 
-                                downloadurl3 = "https://docs.google.com/document/d/" & ID_OF_FILE & "/" & PresentationFileType
+                                downloadurl3 = "https://docs.google.com/presentation/d/" & ID_OF_FILE & "/" & PresentationFileType
 
                             End If
 
@@ -427,10 +429,12 @@ Partial Public Class Form1
             Dim buffer As Int32 = 40000000
 
             Dim objreadstreamAS As StreamReader
-            objreadstreamAS = New StreamReader(objhttpRespAS.GetResponseStream, System.Text.Encoding.ASCII, False, buffer)
+            objreadstreamAS = New StreamReader(objhttpRespAS.GetResponseStream, System.Text.Encoding.UTF8, False, buffer)
             Dim sourceAS As String
 
             sourceAS = objreadstreamAS.ReadToEnd
+            objreadstreamAS.Close()
+            objhttpRespAS.Close()
 
             URL_ID = Mid(DirectoryOfFile, 34, Len(DirectoryOfFile) - 32)
             FilesinFolder = CountCharacter(sourceAS, URL_ID)
@@ -573,7 +577,7 @@ Partial Public Class Form1
 
                                 If SheetsFileType = "copy" Then
 
-                                    downloadurl2 = "https://docs.google.com/document/d/" & ID_OF_FILE & "/" & SheetsFileType
+                                    downloadurl2 = "https://docs.google.com/spreadsheets/d/" & ID_OF_FILE & "/" & SheetsFileType
 
                                 End If
 
@@ -583,7 +587,7 @@ Partial Public Class Form1
 
                                 If PresentationFileType = "copy" Then
 
-                                    downloadurl3 = "https://docs.google.com/document/d/" & ID_OF_FILE & "/" & PresentationFileType
+                                    downloadurl3 = "https://docs.google.com/presentation/d/" & ID_OF_FILE & "/" & PresentationFileType
 
                                 End If
 
@@ -729,6 +733,8 @@ Partial Public Class Form1
                 Dim objreadstream As StreamReader
                 objreadstream = New StreamReader(objhttpResp.GetResponseStream)
                 Dim source As String = objreadstream.ReadToEnd()
+                objreadstream.Close()
+                objhttpResp.Close()
                 ' "'title': '" is 10 characters, so 1-based returnvalue + 11 is the first
                 ' character after it, and the title ends at the next single quote. If the marker
                 ' is missing, IndexOf gives -1 and reading starts at the tenth character instead
@@ -755,6 +761,8 @@ Partial Public Class Form1
                 Dim objreadstream As StreamReader
                 objreadstream = New StreamReader(objhttpResp.GetResponseStream)
                 Dim source As String = objreadstream.ReadToEnd()
+                objreadstream.Close()
+                objhttpResp.Close()
                 ' "content=" is 8 characters, so returnvalue + 10 also skips the opening quote,
                 ' and the value ends at the next double quote. Example: content="My Notes" gives
                 ' My Notes.

@@ -42,18 +42,18 @@ Public Class PasteTests
     End Sub
 
     <Fact>
-    Sub FolderLink_WalksEveryLevelAndFillsGridsAndTree()
-        Dim standIn = Share("top.txt", "Sub/s1.txt", "Sub/s2.txt", "Sub/s3.txt", "Sub/Deep/d1.txt")
+    Sub FolderLink_WalksEveryLevelAndFillsGridsAndTree_KeepingNonAsciiNames()
+        Dim standIn = Share("tôp.txt", "Sub/s1.txt", "Sub/s2.txt", "Sub/s3.txt", "Sub/Déep/d1.txt")
         Dim f = OpenForm1()
         Paste(f, Link(standIn, ""))
-        Assert.Equal({"Root\top.txt", "Root\Sub\s1.txt", "Root\Sub\s2.txt", "Root\Sub\s3.txt", "Root\Sub\Deep\d1.txt"},
+        Assert.Equal({"Root\tôp.txt", "Root\Sub\s1.txt", "Root\Sub\s2.txt", "Root\Sub\s3.txt", "Root\Sub\Déep\d1.txt"},
                      Column(List(f), 0).OrderBy(Function(p) p.Length).ThenBy(Function(p) p).ToArray())
-        Assert.Contains("https://drive.google.com/uc?id=" & DriveStandIn.IdOf("/Sub/Deep/d1.txt") & "&export=download", Column(List(f), 2))
+        Assert.Contains("https://drive.google.com/uc?id=" & DriveStandIn.IdOf("/Sub/Déep/d1.txt") & "&export=download", Column(List(f), 2))
         Dim folders = Shown(f.DataGridView2, 0)
         Assert.Contains("Root\Sub", folders)
-        Assert.Contains("Root\Sub\Deep", folders)
-        Assert.Equal("top.txt", f.TreeView1.Nodes("Root").Nodes("top.txt").Text)
-        Assert.NotNull(f.TreeView1.Nodes("Root").Nodes("Sub").Nodes("Deep").Nodes("d1.txt"))
+        Assert.Contains("Root\Sub\Déep", folders)
+        Assert.Equal("tôp.txt", f.TreeView1.Nodes("Root").Nodes("tôp.txt").Text)
+        Assert.NotNull(f.TreeView1.Nodes("Root").Nodes("Sub").Nodes("Déep").Nodes("d1.txt"))
         Assert.True(f.Button9.Enabled)
         Assert.False(Application.OpenForms.OfType(Of GDriveLinker.Form3).Any())
         f.Close()
