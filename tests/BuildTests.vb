@@ -1,5 +1,5 @@
 ''' <summary>
-''' The build issue: Form1 as the program starts it, CheckForInternet, clearlst.
+''' Building and starting: Form1 as the program starts it, CheckForInternet, clearlst.
 ''' </summary>
 Public Class BuildTests
     <Fact>
