@@ -735,22 +735,22 @@ Partial Public Class Form1
                 Dim source As String = objreadstream.ReadToEnd()
                 objreadstream.Close()
                 objhttpResp.Close()
-                ' "'title': '" is 10 characters, so 1-based returnvalue + 11 is the first
+                ' "'title': '" is 10 characters, so 1-based markerIndex + 11 is the first
                 ' character after it, and the title ends at the next single quote. If the marker
                 ' is missing, IndexOf gives -1 and reading starts at the tenth character instead
                 ' of failing.
-                Dim returnvalue As Long = source.IndexOf("'title': '")
-                Dim returnvalue2 As Long = Len(source) - (returnvalue + 11)
-                Dim returnvalue4 As String = Mid(source, returnvalue + 11, returnvalue2)
-                Dim returnvalue3 As Long = returnvalue4.IndexOf("'")
-                Dim returnvalue5 As String = Mid(returnvalue4, 1, returnvalue3)
-                ' Without a backslash, really stays 0 and the whole title becomes the name.
-                Dim really As Integer = returnvalue5.LastIndexOf("\")
-                If really < 0 Then
-                    really = 0
+                Dim markerIndex As Long = source.IndexOf("'title': '")
+                Dim restLength As Long = Len(source) - (markerIndex + 11)
+                Dim rest As String = Mid(source, markerIndex + 11, restLength)
+                Dim titleEnd As Long = rest.IndexOf("'")
+                Dim title As String = Mid(rest, 1, titleEnd)
+                ' Without a backslash, lastBackslash stays 0 and the whole title becomes the name.
+                Dim lastBackslash As Integer = title.LastIndexOf("\")
+                If lastBackslash < 0 Then
+                    lastBackslash = 0
                 End If
-                Dim removeitbaby As String = Mid(returnvalue5, really + 1, returnvalue5.Length)
-                DTaddList(returnvalue5, removeitbaby, urlDD)
+                Dim fileName As String = Mid(title, lastBackslash + 1, title.Length)
+                DTaddList(title, fileName, urlDD)
                 Catch ex As Exception
                     MsgBox("Error connecting to Google Drive.")
                 End Try
@@ -763,20 +763,20 @@ Partial Public Class Form1
                 Dim source As String = objreadstream.ReadToEnd()
                 objreadstream.Close()
                 objhttpResp.Close()
-                ' "content=" is 8 characters, so returnvalue + 10 also skips the opening quote,
+                ' "content=" is 8 characters, so markerIndex + 10 also skips the opening quote,
                 ' and the value ends at the next double quote. Example: content="My Notes" gives
                 ' My Notes.
-                Dim returnvalue As Long = source.IndexOf("content=")
-                Dim returnvalue2 As Long = Len(source) - (returnvalue + 10)
-                Dim returnvalue4 As String = Mid(source, returnvalue + 10, returnvalue2)
-                Dim returnvalue3 As Long = returnvalue4.IndexOf("""")
-                Dim returnvalue5 As String = Mid(returnvalue4, 1, returnvalue3)
-                Dim really As Integer = returnvalue5.LastIndexOf("\")
-                If really < 0 Then
-                    really = 0
+                Dim markerIndex As Long = source.IndexOf("content=")
+                Dim restLength As Long = Len(source) - (markerIndex + 10)
+                Dim rest As String = Mid(source, markerIndex + 10, restLength)
+                Dim titleEnd As Long = rest.IndexOf("""")
+                Dim title As String = Mid(rest, 1, titleEnd)
+                Dim lastBackslash As Integer = title.LastIndexOf("\")
+                If lastBackslash < 0 Then
+                    lastBackslash = 0
                 End If
-                Dim removeitbaby As String = Mid(returnvalue5, really + 1, returnvalue5.Length)
-                DTaddList(returnvalue5, removeitbaby, urlDD)
+                Dim fileName As String = Mid(title, lastBackslash + 1, title.Length)
+                DTaddList(title, fileName, urlDD)
                 Catch ex As Exception
                     MsgBox("Error connecting to Google Drive.")
                 End Try
