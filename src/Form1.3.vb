@@ -16,7 +16,7 @@ Partial Public Class Form1
     ''' queued as folder entries. An error on one entry skips only that entry, and any other error
     ''' silently ends the walk.
     ''' </summary>
-    Public Sub thirdFolderRun(Main_Directory___lstFILES As String, Folder_Name As String, Folder_ID As String)
+    Public Sub thirdFolderRun(parentPath As String, Folder_Name As String, Folder_ID As String)
 
         Try
 
@@ -37,20 +37,20 @@ Partial Public Class Form1
         Dim initialID As String = ""
         Dim URL_ID As String = ""
         Dim FolderNameValue As String = ""
-        Dim FolderIDCheck As String = ""
+        Dim delimiter As String = ""
         Dim Folder_NAME_OF_FILE As String = ""
         Dim ID_OF_FILE As String = ""
         Dim FilesinFolder As Long = 0
-        Dim nameoffile As String = ""
+        Dim folderTitle As String = ""
         Dim initial As Long = 0
         Dim lastcount As Long = 0
         Dim ptr As Long
 
         Dim fileKeep As Boolean = True
 
-        Dim DirectoryOfFile As String = "https://drive.google.com/open?id=" & Folder_ID
+        Dim folderUrl As String = "https://drive.google.com/open?id=" & Folder_ID
 
-        Dim objhttpReqAS As HttpWebRequest = WebRequest.Create(DirectoryOfFile)
+        Dim objhttpReqAS As HttpWebRequest = WebRequest.Create(folderUrl)
         Dim objhttpRespAS As HttpWebResponse = objhttpReqAS.GetResponse()
         Dim buffer As Int32 = 40000000
 
@@ -65,7 +65,7 @@ Partial Public Class Form1
         ' Mid is 1-based. Character 34 is the first one after the 33-character prefix, and Mid
         ' clamps the over-long length, so URL_ID equals Folder_ID. Example: Folder_ID "abc" gives
         ' a 36-character URL, and Mid(url, 34, 4) returns "abc".
-        URL_ID = Mid(DirectoryOfFile, 34, Len(DirectoryOfFile) - 32)
+        URL_ID = Mid(folderUrl, 34, Len(folderUrl) - 32)
         ' Each match of the ID is taken as one candidate entry, so this count sets how many times
         ' the loop runs.
         FilesinFolder = CountCharacter(sourceAS, URL_ID)
@@ -77,8 +77,8 @@ Partial Public Class Form1
             ' and "</title>" at 140 hold 33 characters, and the first 18 are kept. Without the
             ' tags the length goes negative, Mid throws, and the Catch reports the folder as not
             ' shared.
-            nameoffile = Mid(sourceAS, sourceAS.IndexOf("<title>") + 8, sourceAS.IndexOf("</title>") - sourceAS.IndexOf("<title>") - 22)
-            nameoffile = Replace(nameoffile, "&amp;", "&")
+            folderTitle = Mid(sourceAS, sourceAS.IndexOf("<title>") + 8, sourceAS.IndexOf("</title>") - sourceAS.IndexOf("<title>") - 22)
+            folderTitle = Replace(folderTitle, "&amp;", "&")
         Catch ex As Exception
             ' Handle errors here.
             MsgBox("Error - Folder must first be shareable to 'Anyone who has a link.'")
@@ -93,13 +93,13 @@ Partial Public Class Form1
         ' with a 10-character ID leaves text from index 59. If there is no match, ptr is -1.
         sourceRemaining = Mid(sourceRemaining, ptr + Len(URL_ID), Len(sourceRemaining))
 
-        For step_a As Long = 0 To FilesinFolder - 1
+        For entry As Long = 0 To FilesinFolder - 1
             ptr = sourceRemaining.IndexOf("\x22" & URL_ID)
 
-            If FolderIDCheck = "" Then
-                FolderIDCheck = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) + ptr - 2, 3)
+            If delimiter = "" Then
+                delimiter = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) + ptr - 2, 3)
                 ' Only this value is used, so the delimiter searched for below is \x22.
-                FolderIDCheck = "x22"
+                delimiter = "x22"
             End If
             Dim returnvalue As String = sourceRemaining
             Dim n As Long = 0
@@ -107,12 +107,12 @@ Partial Public Class Form1
             ' Mid is the first character after the delimiter. After two drops, the name is the
             ' text before the third delimiter. Example: abcde\x22,\x22report.pdf\x22 gives
             ' report.pdf.
-            n = returnvalue.IndexOf("\" & FolderIDCheck)
-            returnvalue = Mid(returnvalue, n + Len(FolderIDCheck) + 2, Len(returnvalue))
-            n = returnvalue.IndexOf("\" & FolderIDCheck)
-            returnvalue = Mid(returnvalue, n + Len(FolderIDCheck) + 2, Len(returnvalue))
+            n = returnvalue.IndexOf("\" & delimiter)
+            returnvalue = Mid(returnvalue, n + Len(delimiter) + 2, Len(returnvalue))
+            n = returnvalue.IndexOf("\" & delimiter)
+            returnvalue = Mid(returnvalue, n + Len(delimiter) + 2, Len(returnvalue))
 
-            n = returnvalue.IndexOf("\" & FolderIDCheck)
+            n = returnvalue.IndexOf("\" & delimiter)
 
 
             Try
@@ -123,12 +123,12 @@ Partial Public Class Form1
                 ' A name counts as a file only when it has a dot followed by at most four
                 ' characters. Example: "a.jpeg" gives 6 - 1 = 5 and is kept. "a.backup" gives 7
                 ' and is treated as a folder entry, as is a name with no dot.
-                Dim x As Long = Folder_NAME_OF_FILE.LastIndexOf(".")
-                If x < 0 Then
+                Dim lastDot As Long = Folder_NAME_OF_FILE.LastIndexOf(".")
+                If lastDot < 0 Then
                     fileKeep = False
                 Else
 
-                    If Len(Folder_NAME_OF_FILE) - x > 5 Then
+                    If Len(Folder_NAME_OF_FILE) - lastDot > 5 Then
                         fileKeep = False
                     Else
                         fileKeep = True
@@ -159,22 +159,22 @@ Partial Public Class Form1
                     End If
                 End If
 
-                Dim IDNAME As Long = 0
+                Dim delimiterIndex As Long = 0
                 ' Len(sourceAS) - Len(sourceRemaining) is how much of the page has been consumed.
                 ' Example: a page of 10000 characters with 6000 left, a 20-character ID and
                 ' DistanceToLook 3 start Mid at character 3940. A start below 1 makes Mid throw
                 ' and skips the entry.
-                Dim IDCHECK As String = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) - Len(URL_ID) * DistanceToLook, Len(sourceAS))
+                Dim idText As String = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) - Len(URL_ID) * DistanceToLook, Len(sourceAS))
                 ID_OF_FILE = ""
                 ' Steps from delimiter to delimiter and takes as the file ID the first token
                 ' longer than 20 characters that has no "/" or "\". When no further delimiter
                 ' exists, Mid gets -1 as its length and throws, which leaves the loop through the
                 ' Catch.
                 Do Until Len(ID_OF_FILE) > 20
-                    IDNAME = IDCHECK.IndexOf("\" & FolderIDCheck)
-                    IDCHECK = Mid(IDCHECK, IDNAME + Len(FolderIDCheck) + 2, Len(IDCHECK))
-                    returnvalue = Mid(IDCHECK, 4, IDCHECK.IndexOf("\" & FolderIDCheck))
-                    ID_OF_FILE = Mid(IDCHECK, 1, Len(returnvalue))
+                    delimiterIndex = idText.IndexOf("\" & delimiter)
+                    idText = Mid(idText, delimiterIndex + Len(delimiter) + 2, Len(idText))
+                    returnvalue = Mid(idText, 4, idText.IndexOf("\" & delimiter))
+                    ID_OF_FILE = Mid(idText, 1, Len(returnvalue))
 
                     If ID_OF_FILE.Contains("/") Or ID_OF_FILE.Contains("\") Then
                         ID_OF_FILE = ""
@@ -184,7 +184,7 @@ Partial Public Class Form1
 
                 ' The name before unescaping; the checks on "/" and "," further down test this raw
                 ' form.
-                Dim keepvalue As String = Folder_NAME_OF_FILE
+                Dim rawName As String = Folder_NAME_OF_FILE
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("&amp;", "&")
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("\x27", "'")
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("\x20", " ")
@@ -241,7 +241,7 @@ Partial Public Class Form1
                     If IsDocument = False And IsSheets = False And IsPresentation = False Then
                         ' The path is the parent path, the folder title, then the name. Example:
                         ' "Root\", "Photos" and "a.jpg" give "Root\Photos\a.jpg".
-                        DTaddList(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, "https://drive.google.com/uc?id=" & ID_OF_FILE & "&export=download")
+                        DTaddList(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, "https://drive.google.com/uc?id=" & ID_OF_FILE & "&export=download")
                     Else
 
                         If IsDocument = True Then
@@ -254,7 +254,7 @@ Partial Public Class Form1
 
                             End If
 
-                            DTaddList(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl)
+                            DTaddList(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl)
                         ElseIf IsSheets = True Then
                             Dim downloadurl2 As String = "https://docs.google.com/spreadsheets/d/" & ID_OF_FILE & "/export?format=" & SheetsFileType
 
@@ -264,7 +264,7 @@ Partial Public Class Form1
 
                             End If
 
-                            DTaddList(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl2)
+                            DTaddList(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl2)
                         ElseIf IsPresentation = True Then
                             ' Presentations take the format as a path segment after /export/, not
                             ' as a format= value.
@@ -276,29 +276,29 @@ Partial Public Class Form1
 
                             End If
 
-                            DTaddList(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl3)
+                            DTaddList(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl3)
                         End If
                     End If
 
                     ' True here means the path is already recorded, and then nothing is added.
-                    Dim uniquefolder As Boolean = False
+                    Dim knownFolder As Boolean = False
 
                     For index As Long = 0 To CompleteLSTFolders.Count - 1
-                        If Main_Directory___lstFILES & nameoffile = CompleteLSTFolders(index) Then
-                            uniquefolder = True
+                        If parentPath & folderTitle = CompleteLSTFolders(index) Then
+                            knownFolder = True
                             Exit For
                         End If
                     Next
 
-                    If uniquefolder = False Then
-                        If URL_ID.Contains("/") = True Or nameoffile.Contains("/") Or URL_ID.Contains("\") Or nameoffile.Contains(",") Or URL_ID.Contains(",") Then
+                    If knownFolder = False Then
+                        If URL_ID.Contains("/") = True Or folderTitle.Contains("/") Or URL_ID.Contains("\") Or folderTitle.Contains(",") Or URL_ID.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
                             ' These five Adds keep CompleteLSTIDS, CompleteLSTFolders and the
                             ' three lstX3 lists in step, so add to all of them or to none.
                             CompleteLSTIDS.Add(URL_ID)
-                            CompleteLSTFolders.Add(Main_Directory___lstFILES & nameoffile)
-                            lstFILES3.Add(Main_Directory___lstFILES & nameoffile & "\")
+                            CompleteLSTFolders.Add(parentPath & folderTitle)
+                            lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
                             lstIDS3.Add(ID_OF_FILE)
                         End If
@@ -314,12 +314,12 @@ Partial Public Class Form1
                         End If
                     Next
                     If oldfolder = False Then
-                        If URL_ID.Contains("/") = True Or nameoffile.Contains("/") Or URL_ID.Contains("\") Or nameoffile.Contains(",") Or URL_ID.Contains(",") Then
+                        If URL_ID.Contains("/") = True Or folderTitle.Contains("/") Or URL_ID.Contains("\") Or folderTitle.Contains(",") Or URL_ID.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
                             CompleteLSTIDS.Add(URL_ID)
-                            CompleteLSTFolders.Add(Main_Directory___lstFILES & nameoffile)
-                            lstFILES3.Add(Main_Directory___lstFILES & nameoffile & "\")
+                            CompleteLSTFolders.Add(parentPath & folderTitle)
+                            lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
                             lstIDS3.Add(ID_OF_FILE)
                         End If
@@ -327,18 +327,18 @@ Partial Public Class Form1
                 Else
                     ' True when the ID is already queued. The scan has no Exit For, so it always
                     ' runs to the end.
-                    Dim uniqueID As Boolean = False
+                    Dim knownID As Boolean = False
                     For index As Long = 0 To lstIDS.Count - 1
                         If lstIDS(index) = ID_OF_FILE Then
-                            uniqueID = True
+                            knownID = True
                         End If
                     Next
-                    If uniqueID = False Then
-                        lstFILES.Add(Main_Directory___lstFILES & nameoffile & "\")
+                    If knownID = False Then
+                        lstFILES.Add(parentPath & folderTitle & "\")
                         lstFOLDERS.Add(Folder_NAME_OF_FILE)
                         lstIDS.Add(ID_OF_FILE)
 
-                        lstFILES5.Add(Main_Directory___lstFILES & nameoffile & "\")
+                        lstFILES5.Add(parentPath & folderTitle & "\")
                         lstFOLDERS5.Add(Folder_NAME_OF_FILE)
                         lstIDS5.Add(ID_OF_FILE)
                     End If
@@ -353,12 +353,12 @@ Partial Public Class Form1
                     ' Folder entries are recorded under their own ID and full path, while the
                     ' blocks above record the parent under URL_ID.
                     If oldfile = False Then
-                        If ID_OF_FILE.Contains("/") = True Or keepvalue.Contains("/") Or ID_OF_FILE.Contains("\") Or ID_OF_FILE.Contains(",") Or keepvalue.Contains(",") Then
+                        If ID_OF_FILE.Contains("/") = True Or rawName.Contains("/") Or ID_OF_FILE.Contains("\") Or ID_OF_FILE.Contains(",") Or rawName.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
                             CompleteLSTIDS.Add(ID_OF_FILE)
-                            CompleteLSTFolders.Add(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE)
-                            lstFILES3.Add(Main_Directory___lstFILES & nameoffile & "\")
+                            CompleteLSTFolders.Add(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE)
+                            lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
                             lstIDS3.Add(ID_OF_FILE)
                         End If
@@ -391,7 +391,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The same walk as thirdFolderRun, but it queues folder entries in the lstX2 lists.
     ''' </summary>
-    Public Sub SecondFolderRun(Main_Directory___lstFILES As String, Folder_Name As String, Folder_ID As String)
+    Public Sub SecondFolderRun(parentPath As String, Folder_Name As String, Folder_ID As String)
 
         lstFILES2.Clear()
         lstFOLDERS2.Clear()
@@ -411,20 +411,20 @@ Partial Public Class Form1
             Dim initialID As String = ""
             Dim URL_ID As String = ""
             Dim FolderNameValue As String = ""
-            Dim FolderIDCheck As String = ""
+            Dim delimiter As String = ""
             Dim Folder_NAME_OF_FILE As String = ""
             Dim ID_OF_FILE As String = ""
             Dim FilesinFolder As Long = 0
-            Dim nameoffile As String = ""
+            Dim folderTitle As String = ""
             Dim initial As Long = 0
             Dim lastcount As Long = 0
             Dim ptr As Long
             Dim interlude As Long = 0
             Dim fileKeep As Boolean = True
 
-            Dim DirectoryOfFile As String = "https://drive.google.com/open?id=" & Folder_ID
+            Dim folderUrl As String = "https://drive.google.com/open?id=" & Folder_ID
 
-            Dim objhttpReqAS As HttpWebRequest = WebRequest.Create(DirectoryOfFile)
+            Dim objhttpReqAS As HttpWebRequest = WebRequest.Create(folderUrl)
             Dim objhttpRespAS As HttpWebResponse = objhttpReqAS.GetResponse()
             Dim buffer As Int32 = 40000000
 
@@ -436,12 +436,12 @@ Partial Public Class Form1
             objreadstreamAS.Close()
             objhttpRespAS.Close()
 
-            URL_ID = Mid(DirectoryOfFile, 34, Len(DirectoryOfFile) - 32)
+            URL_ID = Mid(folderUrl, 34, Len(folderUrl) - 32)
             FilesinFolder = CountCharacter(sourceAS, URL_ID)
             Dim sourceRemaining As String = sourceAS
 
             Try
-                nameoffile = Mid(sourceAS, sourceAS.IndexOf("<title>") + 8, sourceAS.IndexOf("</title>") - sourceAS.IndexOf("<title>") - 22)
+                folderTitle = Mid(sourceAS, sourceAS.IndexOf("<title>") + 8, sourceAS.IndexOf("</title>") - sourceAS.IndexOf("<title>") - 22)
             Catch ex As Exception
                 ' Handle errors here.
                 MsgBox("Error - Folder must first be shareable to 'Anyone who has a link.'")
@@ -451,31 +451,31 @@ Partial Public Class Form1
 
             ptr = sourceRemaining.IndexOf("\x22" & URL_ID)
             sourceRemaining = Mid(sourceRemaining, ptr + Len(URL_ID), Len(sourceRemaining))
-            For step_a As Long = 0 To FilesinFolder - 1
+            For entry As Long = 0 To FilesinFolder - 1
                 ptr = sourceRemaining.IndexOf("\x22" & URL_ID)
 
-                If FolderIDCheck = "" Then
-                    FolderIDCheck = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) + ptr - 2, 3)
-                    FolderIDCheck = "x22"
+                If delimiter = "" Then
+                    delimiter = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) + ptr - 2, 3)
+                    delimiter = "x22"
                 End If
                 Dim returnvalue As String = sourceRemaining
                 Dim n As Long = 0
-                n = returnvalue.IndexOf("\" & FolderIDCheck)
-                returnvalue = Mid(returnvalue, n + Len(FolderIDCheck) + 2, Len(returnvalue))
-                n = returnvalue.IndexOf("\" & FolderIDCheck)
-                returnvalue = Mid(returnvalue, n + Len(FolderIDCheck) + 2, Len(returnvalue))
+                n = returnvalue.IndexOf("\" & delimiter)
+                returnvalue = Mid(returnvalue, n + Len(delimiter) + 2, Len(returnvalue))
+                n = returnvalue.IndexOf("\" & delimiter)
+                returnvalue = Mid(returnvalue, n + Len(delimiter) + 2, Len(returnvalue))
 
-                n = returnvalue.IndexOf("\" & FolderIDCheck)
+                n = returnvalue.IndexOf("\" & delimiter)
 
                 Try
                     Folder_NAME_OF_FILE = Mid(returnvalue, 1, n)
 
-                    Dim x As Long = Folder_NAME_OF_FILE.LastIndexOf(".")
-                    If x < 0 Then
+                    Dim lastDot As Long = Folder_NAME_OF_FILE.LastIndexOf(".")
+                    If lastDot < 0 Then
                     fileKeep = False
                 Else
 
-                    If Len(Folder_NAME_OF_FILE) - x > 5 Then
+                    If Len(Folder_NAME_OF_FILE) - lastDot > 5 Then
                         fileKeep = False
                     Else
                         fileKeep = True
@@ -501,17 +501,17 @@ Partial Public Class Form1
                     End If
                 End If
 
-                Dim IDNAME As Long = 0
+                Dim delimiterIndex As Long = 0
                 ' Here the ID is the first token after the start point, whatever its length or
                 ' content, with no 20-character loop as in thirdFolderRun.
-                Dim IDCHECK As String = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) - Len(URL_ID) * DistanceToLook, Len(sourceAS))
-                IDNAME = IDCHECK.IndexOf("\" & FolderIDCheck)
-                IDCHECK = Mid(IDCHECK, IDNAME + Len(FolderIDCheck) + 2, Len(IDCHECK))
-                returnvalue = Mid(IDCHECK, 4, IDCHECK.IndexOf("\" & FolderIDCheck))
-                ID_OF_FILE = Mid(IDCHECK, 1, Len(returnvalue))
+                Dim idText As String = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) - Len(URL_ID) * DistanceToLook, Len(sourceAS))
+                delimiterIndex = idText.IndexOf("\" & delimiter)
+                idText = Mid(idText, delimiterIndex + Len(delimiter) + 2, Len(idText))
+                returnvalue = Mid(idText, 4, idText.IndexOf("\" & delimiter))
+                ID_OF_FILE = Mid(idText, 1, Len(returnvalue))
                 sourceRemaining = Mid(sourceRemaining, ptr + Len(URL_ID), Len(sourceRemaining))
 
-                Dim keepvalue As String = Folder_NAME_OF_FILE
+                Dim rawName As String = Folder_NAME_OF_FILE
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("&amp;", "&")
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("\x27", "'")
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("\x20", " ")
@@ -559,7 +559,7 @@ Partial Public Class Form1
 
                     If fileKeep = True Then
                         If IsDocument = False And IsSheets = False And IsPresentation = False Then
-                            DTaddList(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, "https://drive.google.com/uc?id=" & ID_OF_FILE & "&export=download")
+                            DTaddList(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, "https://drive.google.com/uc?id=" & ID_OF_FILE & "&export=download")
                         Else
 
                             If IsDocument = True Then
@@ -571,7 +571,7 @@ Partial Public Class Form1
 
                                 End If
 
-                                DTaddList(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl)
+                                DTaddList(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl)
                             ElseIf IsSheets = True Then
                                 Dim downloadurl2 As String = "https://docs.google.com/spreadsheets/d/" & ID_OF_FILE & "/export?format=" & SheetsFileType
 
@@ -581,7 +581,7 @@ Partial Public Class Form1
 
                                 End If
 
-                                DTaddList(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl2)
+                                DTaddList(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl2)
                             ElseIf IsPresentation = True Then
                                 Dim downloadurl3 As String = "https://docs.google.com/presentation/d/" & ID_OF_FILE & "/export/" & PresentationFileType
 
@@ -591,26 +591,26 @@ Partial Public Class Form1
 
                                 End If
 
-                                DTaddList(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl3)
+                                DTaddList(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE, Folder_NAME_OF_FILE, downloadurl3)
                             End If
                         End If
 
-                        Dim uniquefolder As Boolean = False
+                        Dim knownFolder As Boolean = False
 
                         For index As Long = 0 To CompleteLSTFolders.Count - 1
-                            If Main_Directory___lstFILES & nameoffile = CompleteLSTFolders(index) Then
-                                uniquefolder = True
+                            If parentPath & folderTitle = CompleteLSTFolders(index) Then
+                                knownFolder = True
                                 Exit For
                             End If
                         Next
 
-                        If uniquefolder = False Then
-                        If URL_ID.Contains("/") = True Or nameoffile.Contains("/") Or URL_ID.Contains("\") Or nameoffile.Contains(",") Or URL_ID.Contains(",") Then
+                        If knownFolder = False Then
+                        If URL_ID.Contains("/") = True Or folderTitle.Contains("/") Or URL_ID.Contains("\") Or folderTitle.Contains(",") Or URL_ID.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
                             CompleteLSTIDS.Add(URL_ID)
-                            CompleteLSTFolders.Add(Main_Directory___lstFILES & nameoffile)
-                            lstFILES3.Add(Main_Directory___lstFILES & nameoffile & "\")
+                            CompleteLSTFolders.Add(parentPath & folderTitle)
+                            lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
                             lstIDS3.Add(ID_OF_FILE)
                         End If
@@ -624,29 +624,29 @@ Partial Public Class Form1
                             End If
                         Next
                         If oldfolder = False Then
-                        If URL_ID.Contains("/") = True Or nameoffile.Contains("/") Or URL_ID.Contains("\") Or URL_ID.Contains(",") Or nameoffile.Contains(",") Then
+                        If URL_ID.Contains("/") = True Or folderTitle.Contains("/") Or URL_ID.Contains("\") Or URL_ID.Contains(",") Or folderTitle.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
                             CompleteLSTIDS.Add(URL_ID)
-                            CompleteLSTFolders.Add(Main_Directory___lstFILES & nameoffile)
-                            lstFILES3.Add(Main_Directory___lstFILES & nameoffile & "\")
+                            CompleteLSTFolders.Add(parentPath & folderTitle)
+                            lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
                             lstIDS3.Add(ID_OF_FILE)
                         End If
                     End If
                 Else
-                    Dim uniqueID As Boolean = False
+                    Dim knownID As Boolean = False
                     For index As Long = 0 To lstIDS2.Count - 1
                         If lstIDS2(index) = ID_OF_FILE Then
-                            uniqueID = True
+                            knownID = True
                         End If
                     Next
-                    If uniqueID = False Then
-                        lstFILES2.Add(Main_Directory___lstFILES & nameoffile & "\")
+                    If knownID = False Then
+                        lstFILES2.Add(parentPath & folderTitle & "\")
                         lstFOLDERS2.Add(Folder_NAME_OF_FILE)
                         lstIDS2.Add(ID_OF_FILE)
 
-                        lstFILES5.Add(Main_Directory___lstFILES & nameoffile & "\")
+                        lstFILES5.Add(parentPath & folderTitle & "\")
                         lstFOLDERS5.Add(Folder_NAME_OF_FILE)
                         lstIDS5.Add(ID_OF_FILE)
                     End If
@@ -659,12 +659,12 @@ Partial Public Class Form1
                         End If
                     Next
                     If oldfile = False Then
-                        If ID_OF_FILE.Contains("/") = True Or keepvalue.Contains("/") Or ID_OF_FILE.Contains("\") Or ID_OF_FILE.Contains(",") Or keepvalue.Contains(",") Then
+                        If ID_OF_FILE.Contains("/") = True Or rawName.Contains("/") Or ID_OF_FILE.Contains("\") Or ID_OF_FILE.Contains(",") Or rawName.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
                             CompleteLSTIDS.Add(ID_OF_FILE)
-                            CompleteLSTFolders.Add(Main_Directory___lstFILES & nameoffile & "\" & Folder_NAME_OF_FILE)
-                            lstFILES3.Add(Main_Directory___lstFILES & nameoffile & "\")
+                            CompleteLSTFolders.Add(parentPath & folderTitle & "\" & Folder_NAME_OF_FILE)
+                            lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
                             lstIDS3.Add(ID_OF_FILE)
                         End If
