@@ -20,30 +20,17 @@ Partial Public Class Form1
 
         Try
 
-
-        Dim lstFILES5 As New Generic.List(Of String)
-        Dim lstFOLDERS5 As New Generic.List(Of String)
-        Dim lstIDS5 As New Generic.List(Of String)
-        lstFILES5.Clear()
-        lstFOLDERS5.Clear()
-        lstIDS5.Clear()
-
         ' These lists are cleared on every call and refilled with this folder's entries, so a
         ' caller must read them before the next call.
         lstFILES.Clear()
         lstFOLDERS.Clear()
         lstIDS.Clear()
 
-        Dim initialID As String = ""
-        Dim URL_ID As String = ""
-        Dim FolderNameValue As String = ""
         Dim delimiter As String = ""
         Dim Folder_NAME_OF_FILE As String = ""
         Dim ID_OF_FILE As String = ""
         Dim FilesinFolder As Long = 0
         Dim folderTitle As String = ""
-        Dim initial As Long = 0
-        Dim lastcount As Long = 0
         Dim ptr As Long
 
         Dim fileKeep As Boolean = True
@@ -62,13 +49,9 @@ Partial Public Class Form1
         objreadstreamAS.Close()
         objhttpRespAS.Close()
 
-        ' Mid is 1-based. Character 34 is the first one after the 33-character prefix, and Mid
-        ' clamps the over-long length, so URL_ID equals Folder_ID. Example: Folder_ID "abc" gives
-        ' a 36-character URL, and Mid(url, 34, 4) returns "abc".
-        URL_ID = Mid(folderUrl, 34, Len(folderUrl) - 32)
         ' Each match of the ID is taken as one candidate entry, so this count sets how many times
         ' the loop runs.
-        FilesinFolder = CountCharacter(sourceAS, URL_ID)
+        FilesinFolder = CountCharacter(sourceAS, Folder_ID)
         Dim sourceRemaining As String = sourceAS
 
         Try
@@ -87,14 +70,14 @@ Partial Public Class Form1
         End Try
 
         ' "\x22" is four literal characters, since Visual Basic strings have no escapes.
-        ptr = sourceRemaining.IndexOf("\x22" & URL_ID)
-        ' The cut starts Len(URL_ID) - 1 characters into the match and keeps only the last five
+        ptr = sourceRemaining.IndexOf("\x22" & Folder_ID)
+        ' The cut starts Len(Folder_ID) - 1 characters into the match and keeps only the last five
         ' characters of the ID, so the same match is not found again. Example: a match at index 50
         ' with a 10-character ID leaves text from index 59. If there is no match, ptr is -1.
-        sourceRemaining = Mid(sourceRemaining, ptr + Len(URL_ID), Len(sourceRemaining))
+        sourceRemaining = Mid(sourceRemaining, ptr + Len(Folder_ID), Len(sourceRemaining))
 
         For entry As Long = 0 To FilesinFolder - 1
-            ptr = sourceRemaining.IndexOf("\x22" & URL_ID)
+            ptr = sourceRemaining.IndexOf("\x22" & Folder_ID)
 
             If delimiter = "" Then
                 delimiter = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) + ptr - 2, 3)
@@ -164,7 +147,7 @@ Partial Public Class Form1
                 ' Example: a page of 10000 characters with 6000 left, a 20-character ID and
                 ' DistanceToLook 3 start Mid at character 3940. A start below 1 makes Mid throw
                 ' and skips the entry.
-                Dim idText As String = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) - Len(URL_ID) * DistanceToLook, Len(sourceAS))
+                Dim idText As String = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) - Len(Folder_ID) * DistanceToLook, Len(sourceAS))
                 ID_OF_FILE = ""
                 ' Steps from delimiter to delimiter and takes as the file ID the first token
                 ' longer than 20 characters that has no "/" or "\". When no further delimiter
@@ -229,12 +212,8 @@ Partial Public Class Form1
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("\\u003D", "=")
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("\\u003E", ">")
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("\\u003F", "?")
-                sourceRemaining = Mid(sourceRemaining, ptr + Len(URL_ID), Len(sourceRemaining))
+                sourceRemaining = Mid(sourceRemaining, ptr + Len(Folder_ID), Len(sourceRemaining))
 
-                Dim checknext As Boolean = Folder_NAME_OF_FILE.Contains("\\u0026")
-                If checknext = True Then
-                    Dim p As String = "p"
-                End If
                 'This is where you check if it is a file or a folder. If it is a file, add to the listbox and append to text file.
 
                 If fileKeep = True Then
@@ -291,12 +270,12 @@ Partial Public Class Form1
                     Next
 
                     If knownFolder = False Then
-                        If URL_ID.Contains("/") = True Or folderTitle.Contains("/") Or URL_ID.Contains("\") Or folderTitle.Contains(",") Or URL_ID.Contains(",") Then
+                        If Folder_ID.Contains("/") = True Or folderTitle.Contains("/") Or Folder_ID.Contains("\") Or folderTitle.Contains(",") Or Folder_ID.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
                             ' These five Adds keep CompleteLSTIDS, CompleteLSTFolders and the
                             ' three lstX3 lists in step, so add to all of them or to none.
-                            CompleteLSTIDS.Add(URL_ID)
+                            CompleteLSTIDS.Add(Folder_ID)
                             CompleteLSTFolders.Add(parentPath & folderTitle)
                             lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
@@ -305,19 +284,19 @@ Partial Public Class Form1
                     End If
 
                     ' This block adds only when the path was known but the ID was not. When the
-                    ' block above just added URL_ID, it is found here.
+                    ' block above just added Folder_ID, it is found here.
                     Dim oldfolder As Boolean = False
                     For q As Long = 0 To CompleteLSTIDS.Count - 1
-                        If URL_ID = CompleteLSTIDS(q) Then
+                        If Folder_ID = CompleteLSTIDS(q) Then
                             oldfolder = True
                             Exit For
                         End If
                     Next
                     If oldfolder = False Then
-                        If URL_ID.Contains("/") = True Or folderTitle.Contains("/") Or URL_ID.Contains("\") Or folderTitle.Contains(",") Or URL_ID.Contains(",") Then
+                        If Folder_ID.Contains("/") = True Or folderTitle.Contains("/") Or Folder_ID.Contains("\") Or folderTitle.Contains(",") Or Folder_ID.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
-                            CompleteLSTIDS.Add(URL_ID)
+                            CompleteLSTIDS.Add(Folder_ID)
                             CompleteLSTFolders.Add(parentPath & folderTitle)
                             lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
@@ -337,10 +316,6 @@ Partial Public Class Form1
                         lstFILES.Add(parentPath & folderTitle & "\")
                         lstFOLDERS.Add(Folder_NAME_OF_FILE)
                         lstIDS.Add(ID_OF_FILE)
-
-                        lstFILES5.Add(parentPath & folderTitle & "\")
-                        lstFOLDERS5.Add(Folder_NAME_OF_FILE)
-                        lstIDS5.Add(ID_OF_FILE)
                     End If
 
                     Dim oldfile As Boolean = False
@@ -351,7 +326,7 @@ Partial Public Class Form1
                         End If
                     Next
                     ' Folder entries are recorded under their own ID and full path, while the
-                    ' blocks above record the parent under URL_ID.
+                    ' blocks above record the parent under Folder_ID.
                     If oldfile = False Then
                         If ID_OF_FILE.Contains("/") = True Or rawName.Contains("/") Or ID_OF_FILE.Contains("\") Or ID_OF_FILE.Contains(",") Or rawName.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
@@ -397,29 +372,16 @@ Partial Public Class Form1
         lstFOLDERS2.Clear()
         lstIDS2.Clear()
 
-        Dim lstFILES5 As New Generic.List(Of String)
-        Dim lstFOLDERS5 As New Generic.List(Of String)
-        Dim lstIDS5 As New Generic.List(Of String)
-        lstFILES5.Clear()
-        lstFOLDERS5.Clear()
-        lstIDS5.Clear()
-
         'Let's be more effecient. Rather than keep checking nested folders and their children, let's populate the results into arrays.
 
 
         Try
-            Dim initialID As String = ""
-            Dim URL_ID As String = ""
-            Dim FolderNameValue As String = ""
             Dim delimiter As String = ""
             Dim Folder_NAME_OF_FILE As String = ""
             Dim ID_OF_FILE As String = ""
             Dim FilesinFolder As Long = 0
             Dim folderTitle As String = ""
-            Dim initial As Long = 0
-            Dim lastcount As Long = 0
             Dim ptr As Long
-            Dim interlude As Long = 0
             Dim fileKeep As Boolean = True
 
             Dim folderUrl As String = "https://drive.google.com/open?id=" & Folder_ID
@@ -436,8 +398,7 @@ Partial Public Class Form1
             objreadstreamAS.Close()
             objhttpRespAS.Close()
 
-            URL_ID = Mid(folderUrl, 34, Len(folderUrl) - 32)
-            FilesinFolder = CountCharacter(sourceAS, URL_ID)
+            FilesinFolder = CountCharacter(sourceAS, Folder_ID)
             Dim sourceRemaining As String = sourceAS
 
             Try
@@ -449,10 +410,10 @@ Partial Public Class Form1
                 Return
             End Try
 
-            ptr = sourceRemaining.IndexOf("\x22" & URL_ID)
-            sourceRemaining = Mid(sourceRemaining, ptr + Len(URL_ID), Len(sourceRemaining))
+            ptr = sourceRemaining.IndexOf("\x22" & Folder_ID)
+            sourceRemaining = Mid(sourceRemaining, ptr + Len(Folder_ID), Len(sourceRemaining))
             For entry As Long = 0 To FilesinFolder - 1
-                ptr = sourceRemaining.IndexOf("\x22" & URL_ID)
+                ptr = sourceRemaining.IndexOf("\x22" & Folder_ID)
 
                 If delimiter = "" Then
                     delimiter = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) + ptr - 2, 3)
@@ -504,12 +465,12 @@ Partial Public Class Form1
                 Dim delimiterIndex As Long = 0
                 ' Here the ID is the first token after the start point, whatever its length or
                 ' content, with no 20-character loop as in thirdFolderRun.
-                Dim idText As String = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) - Len(URL_ID) * DistanceToLook, Len(sourceAS))
+                Dim idText As String = Mid(sourceAS, Len(sourceAS) - Len(sourceRemaining) - Len(Folder_ID) * DistanceToLook, Len(sourceAS))
                 delimiterIndex = idText.IndexOf("\" & delimiter)
                 idText = Mid(idText, delimiterIndex + Len(delimiter) + 2, Len(idText))
                 returnvalue = Mid(idText, 4, idText.IndexOf("\" & delimiter))
                 ID_OF_FILE = Mid(idText, 1, Len(returnvalue))
-                sourceRemaining = Mid(sourceRemaining, ptr + Len(URL_ID), Len(sourceRemaining))
+                sourceRemaining = Mid(sourceRemaining, ptr + Len(Folder_ID), Len(sourceRemaining))
 
                 Dim rawName As String = Folder_NAME_OF_FILE
                 Folder_NAME_OF_FILE = Folder_NAME_OF_FILE.Replace("&amp;", "&")
@@ -605,10 +566,10 @@ Partial Public Class Form1
                         Next
 
                         If knownFolder = False Then
-                        If URL_ID.Contains("/") = True Or folderTitle.Contains("/") Or URL_ID.Contains("\") Or folderTitle.Contains(",") Or URL_ID.Contains(",") Then
+                        If Folder_ID.Contains("/") = True Or folderTitle.Contains("/") Or Folder_ID.Contains("\") Or folderTitle.Contains(",") Or Folder_ID.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
-                            CompleteLSTIDS.Add(URL_ID)
+                            CompleteLSTIDS.Add(Folder_ID)
                             CompleteLSTFolders.Add(parentPath & folderTitle)
                             lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
@@ -618,16 +579,16 @@ Partial Public Class Form1
 
                         Dim oldfolder As Boolean = False
                         For i = 0 To CompleteLSTIDS.Count - 1
-                            If URL_ID = CompleteLSTIDS(i) Then
+                            If Folder_ID = CompleteLSTIDS(i) Then
                                 oldfolder = True
                                 Exit For
                             End If
                         Next
                         If oldfolder = False Then
-                        If URL_ID.Contains("/") = True Or folderTitle.Contains("/") Or URL_ID.Contains("\") Or URL_ID.Contains(",") Or folderTitle.Contains(",") Then
+                        If Folder_ID.Contains("/") = True Or folderTitle.Contains("/") Or Folder_ID.Contains("\") Or Folder_ID.Contains(",") Or folderTitle.Contains(",") Then
                             'Do nothing as is contains a name that could be maliscous (directory traversal).
                         Else
-                            CompleteLSTIDS.Add(URL_ID)
+                            CompleteLSTIDS.Add(Folder_ID)
                             CompleteLSTFolders.Add(parentPath & folderTitle)
                             lstFILES3.Add(parentPath & folderTitle & "\")
                             lstFOLDERS3.Add(Folder_NAME_OF_FILE)
@@ -645,10 +606,6 @@ Partial Public Class Form1
                         lstFILES2.Add(parentPath & folderTitle & "\")
                         lstFOLDERS2.Add(Folder_NAME_OF_FILE)
                         lstIDS2.Add(ID_OF_FILE)
-
-                        lstFILES5.Add(parentPath & folderTitle & "\")
-                        lstFOLDERS5.Add(Folder_NAME_OF_FILE)
-                        lstIDS5.Add(ID_OF_FILE)
                     End If
 
                     Dim oldfile As Boolean = False
