@@ -51,7 +51,7 @@ Partial Public Class Form1
 
         ' Each match of the ID is taken as one candidate entry, so this count sets how many times
         ' the loop runs.
-        FilesinFolder = CountCharacter(sourceAS, Folder_ID)
+        FilesinFolder = CountMatches(sourceAS, Folder_ID)
         Dim sourceRemaining As String = sourceAS
 
         Try
@@ -398,7 +398,7 @@ Partial Public Class Form1
             objreadstreamAS.Close()
             objhttpRespAS.Close()
 
-            FilesinFolder = CountCharacter(sourceAS, Folder_ID)
+            FilesinFolder = CountMatches(sourceAS, Folder_ID)
             Dim sourceRemaining As String = sourceAS
 
             Try
@@ -645,12 +645,11 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' ch is read as a regular expression, not literal text. Example: ("abab", "ab") gives 2. An
-    ''' empty ch matches at every position and gives Len(value) + 1.
+    ''' pattern is read as a regular expression, not literal text. Example: ("abab", "ab") gives 2.
+    ''' An empty pattern matches at every position and gives Len(value) + 1.
     ''' </summary>
-    Public Function CountCharacter(ByVal value As String, ByVal ch As String) As Long
-        Dim cnt As Long = Regex.Matches(value, ch).Count
-        Return cnt
+    Public Function CountMatches(ByVal value As String, ByVal pattern As String) As Long
+        Return Regex.Matches(value, pattern).Count
     End Function
 
     ''' <summary>
